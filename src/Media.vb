@@ -7,7 +7,7 @@ Public Class Media
         My.Computer.Audio.Stop()
     End Sub
 
-    ' The MIDI music is left out: it would need the Windows MCI sequencer, which Mono lacks, and a stand-in does not fit under the size limit.
+    ' The MIDI music is left out: it would need the Windows MCI sequencer, which Mono lacks.
     Public Sub LeseMID(File)
     End Sub
 
