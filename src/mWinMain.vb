@@ -8,12 +8,9 @@ Module mWinMain
 
     <STAThread()> _
     Public Sub MAIN()
-        Dim blnClose As Boolean
-
         MYFULLSCREEN.ShowForms()
         MYMAIN()
-        blnClose = MYFULLSCREEN.GetIsClose
-        If Not blnClose Then
+        If Not MYFULLSCREEN.GetIsClose Then
             MYFULLSCREEN.CloseForms()
             MYFULLSCREEN.UnloadForms()
         End If
@@ -22,7 +19,6 @@ Module mWinMain
 
     Private Sub MYMAIN()
         Dim blnClose As Boolean
-        Dim bytActAnim As Byte
 
         MYFULLSCREEN.LoadBitMap("bmp\foto.bmp", 0, False)   'Bild laden
         MYFULLSCREEN.LoadBitMap("bmp\sprite.bmp", 1, True)   'ColorKey in RGB (0,0,0) abschalten
@@ -43,7 +39,7 @@ Module mWinMain
             ' and sprite must follow it or they are hidden.
             MYFULLSCREEN.GetBackBufferG.DrawImage(MYFULLSCREEN.GetBitMap(0), 0, 0)
             MYFULLSCREEN.MYFONT.TextAusgabe(0, 5, "press mouse to exit", True)
-            bytActAnim = MYFULLSCREEN.MYANIM.Animation(0)
+            MYFULLSCREEN.MYANIM.Animation(0)
             ' Subtracting 16, half the 32-pixel sprite size, centres the sprite on the cursor: a
             ' mouse at 100,100 draws it from 84,84.
             MYFULLSCREEN.CopyBitMapBackBuffer(MYFULLSCREEN.GetMausX - 16, MYFULLSCREEN.GetMausY - 16, _
