@@ -40,11 +40,11 @@ Namespace cFullScreenGDI_
         End Sub
 
         Public Function GetMausX() As Integer
-            Return Control.MousePosition.X * 320 \ frmMain.Width
+            Return Control.MousePosition.X * bmpBack.Width \ frmMain.Width
         End Function
 
         Public Function GetMausY() As Integer
-            Return Control.MousePosition.Y * 200 \ frmMain.Height
+            Return Control.MousePosition.Y * bmpBack.Height \ frmMain.Height
         End Function
 
         Public Function GetMausB() As Integer
